@@ -10,6 +10,14 @@ Module Common
     ''' <summary>
     ''' 起動オプション区分
     ''' </summary>
+    Public Enum _BOOT_OPT
+        _NORMAL_START
+        _FORCE_OVERWRITE
+    End Enum
+
+    ''' <summary>
+    ''' 起動オプション区分
+    ''' </summary>
     Public gBoot As _BOOT_OPT
 
     ''' <summary>

@@ -248,6 +248,38 @@ Public Class Form1
         Return -1
 
     End Function
+    ''' <summary>
+    ''' サーバ上の実行ファイルのURLを返却する
+    ''' </summary>
+    ''' <returns>
+    ''' True: pMessage にURL<br />
+    ''' False: pMessage にエラー内容
+    ''' </returns>
+    Public Function getNewProgramFilePath(pCmds() As String, ByRef pMessage As String) As Boolean
+
+        Dim rURL As String = "http://www.download-server.example/hdm8000/"
+        If gTestFlag Then
+            rURL = "http://203.0.113.47/hdm8000/"
+        End If
+        rURL = rURL & ExeFile
+
+        Dim response As WebResponse = Nothing
+        Try
+            Dim request As WebRequest = WebRequest.Create(rURL)
+            request.Method = "HEAD"
+            response = request.GetResponse()
+            pMessage = rURL
+            Return True
+        Catch ex As Exception
+            pMessage = ex.Message
+            Return False
+        Finally
+            If response IsNot Nothing Then
+                response.Close()
+            End If
+        End Try
+
+    End Function
 
 
 

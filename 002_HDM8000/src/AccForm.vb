@@ -110,7 +110,7 @@ Public Class AccForm
             sendMail = True
         End If
 
-        regInfo.SerialNo = HDM8000Info.HdmSerial
+        regInfo.SerialNo = HDM8000Info.Serial
         regInfo.ComName = lblComName.Text.Trim
         regInfo.ComKana = lblComKana.Text.Trim
         regInfo.SecName = lblSecName.Text.Trim

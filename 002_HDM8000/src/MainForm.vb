@@ -226,7 +226,7 @@ Public Class MainForm
                 If gUserStatus >= _USER_STATUS.NO_GET_LIMIT Then
                     If getAppLimit() Then
                         '   制限情報取得成功
-                        lblLimit.Text = gTpLimitInfo.START_DATE & " ～ " & gTpLimitInfo.END_DATE
+                        lblLimit.Text = gTpLimitInfo.StartDate & " ～ " & gTpLimitInfo.EndDate
                     Else
                         lblLimit.Text = "取得できません"
                     End If
@@ -428,7 +428,7 @@ Public Class MainForm
         If gUserStatus >= _USER_STATUS.NO_GET_LIMIT Then
             If getAppLimit() Then
                 '   制限情報取得成功
-                lblLimit.Text = gTpLimitInfo.START_DATE & " ～ " & gTpLimitInfo.END_DATE
+                lblLimit.Text = gTpLimitInfo.StartDate & " ～ " & gTpLimitInfo.EndDate
             Else
                 lblLimit.Text = "取得できません"
             End If
@@ -458,7 +458,7 @@ Public Class MainForm
         '
         If getAppLimit() Then
             '   制限情報取得成功
-            lblLimit.Text = gTpLimitInfo.START_DATE & " ～ " & gTpLimitInfo.END_DATE
+            lblLimit.Text = gTpLimitInfo.StartDate & " ～ " & gTpLimitInfo.EndDate
         End If
     End Sub
 
