@@ -1,5 +1,7 @@
 Imports System.IO
 Imports System.Net
+Imports System.Net.Sockets
+Imports System.Threading
 Imports HDM8000
 Imports Xunit
 
@@ -11,8 +13,13 @@ Public Class MainFormTests
         Dim serial As String = "MF-" & Guid.NewGuid().ToString("N").Substring(0, 8)
         StandIn.Register(serial)
         StandIn.Device(serial)
+        ' The zip library's first download breaks off partway: no part of it may stay beside the exe.
+        Dim dll As String = Path.Combine(Path.GetDirectoryName(GetType(MainForm).Assembly.Location), "ICSharpCode.SharpZipLib.dll")
+        Dim dropped As Thread = DropPartway.Serve()
         Using f As New MainForm()
             f.Show()
+            Assert.True(dropped.Join(5000))
+            Assert.False(File.Exists(dll))
             Assert.Equal(serial, f.lblSerial.Text)
             Assert.Equal("PW-" & serial, f.lblPass.Text)
             Assert.Equal("テスト商事", f.lblCompany.Text)
@@ -50,4 +57,29 @@ Public Class MainFormTests
         End Try
     End Sub
 
+End Class
+
+''' <summary>Answers the zip library's https URL with 1000 of the 100000 bytes it announces, then drops.</summary>
+Public Class DropPartway
+    Implements IWebRequestCreate
+    Private Shared ReadOnly Listener As New TcpListener(IPAddress.Loopback, 0)
+
+    Public Shared Function Serve() As Thread
+        Listener.Start()
+        WebRequest.RegisterPrefix("https://downloads.example/", New DropPartway())
+        Serve = New Thread(Sub()
+                               Using c As TcpClient = Listener.AcceptTcpClient(), s As NetworkStream = c.GetStream()
+                                   s.Read(New Byte(4095) {}, 0, 4096)
+                                   Dim head As Byte() = Text.Encoding.ASCII.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Content-Length: 100000" & vbCrLf & vbCrLf)
+                                   s.Write(head, 0, head.Length)
+                                   s.Write(New Byte(999) {}, 0, 1000)
+                               End Using
+                           End Sub)
+        Serve.Start()
+    End Function
+
+    Public Function Create(ByVal uri As Uri) As WebRequest Implements IWebRequestCreate.Create
+        Create = WebRequest.Create("http://127.0.0.1:" & CType(Listener.LocalEndpoint, IPEndPoint).Port & uri.AbsolutePath)
+        Create.Proxy = Nothing
+    End Function
 End Class

@@ -28,7 +28,7 @@ Public Class Form1
             ' 本来は「起動オプション」のはずが、「検証テストモード」にする
             Dim gtstr As String = cmds(1).Trim
             ' 上書き保存指定なのか？
-            If gtstr.Substring(0, 2) = "v=" Then
+            If gtstr.StartsWith("v=") Then
                 gBoot = _BOOT_OPT._FORCE_OVERWRITE
                 ' 検証テストモードなのか？
             ElseIf gtstr.ToUpper = "TST" Then
@@ -157,10 +157,11 @@ Public Class Form1
     Private Sub downloadClient_DownloadProgressChanged(ByVal sender As Object, ByVal e As System.Net.DownloadProgressChangedEventArgs)
 
         ' 最大値・値の設定
-        If Me.PBar.Maximum <> e.TotalBytesToReceive Then
+        ' サイズ不明 (-1) の場合は最大値を変えない
+        If e.TotalBytesToReceive >= 0 And Me.PBar.Maximum <> e.TotalBytesToReceive Then
             Me.PBar.Maximum = CInt(e.TotalBytesToReceive)
         End If
-        Me.PBar.Value = CInt(e.BytesReceived)
+        Me.PBar.Value = Math.Min(CInt(e.BytesReceived), Me.PBar.Maximum)
 
         '進捗状況を表示する
         Me.Label2.Text = String.Format("{0}% ({1}byte 中 {2}byte) ダウンロードが終了しました。", e.ProgressPercentage, e.TotalBytesToReceive, e.BytesReceived)
@@ -179,6 +180,8 @@ Public Class Form1
 
             Me.Label2.Text = ("エラー:{" _
                             + (e.Error.Message + "}"))
+            ' 途中までのファイルは残さない（次回起動時に再ダウンロードする）
+            File.Delete(AppPath & "\" & exeFile)
         Else
 
             Me.Label2.Text = "ダウンロードが完了しました。"
@@ -228,8 +231,9 @@ Public Class Form1
 
             Catch ex As Exception
 
-                ' 無愛想なメッセージですが、変更する要素すら感じないのでスルー
-                If ex.Message.IndexOf("(407) プロキシ認証が必要です") >= 0 Then
+                ' プロキシ認証が必要 (407) なのか？
+                Dim webResponse As HttpWebResponse = If(TypeOf ex Is WebException, TryCast(CType(ex, WebException).Response, HttpWebResponse), Nothing)
+                If webResponse IsNot Nothing AndAlso webResponse.StatusCode = HttpStatusCode.ProxyAuthenticationRequired Then
 
                     Return 2
 

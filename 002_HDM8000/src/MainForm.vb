@@ -177,17 +177,27 @@ Public Class MainForm
                 Dim lobj_resp As HttpWebResponse = lobj_req.GetResponse()
                 Dim lobj_reader As Stream = lobj_resp.GetResponseStream()
                 Dim lobj_writer As New FileStream(lstr_dllpath, FileMode.Create, FileAccess.Write)
-                Dim buf(1023) As Byte
-                Dim bufferSize As Integer = lobj_reader.Read(buf, 0, buf.Length) '読込
+                Try
+                    Dim buf(1023) As Byte
+                    Dim bufferSize As Integer = lobj_reader.Read(buf, 0, buf.Length) '読込
 
-                Do While (bufferSize > 0)
-                    ' 読込が有る場合のみ書込
-                    lobj_writer.Write(buf, 0, bufferSize)
-                    bufferSize = lobj_reader.Read(buf, 0, buf.Length)
-                Loop
-                ' ストリームを閉じる
-                lobj_writer.Close()
-                lobj_reader.Close()
+                    Do While (bufferSize > 0)
+                        ' 読込が有る場合のみ書込
+                        lobj_writer.Write(buf, 0, bufferSize)
+                        bufferSize = lobj_reader.Read(buf, 0, buf.Length)
+                    Loop
+                    ' 途中で切れた（サイズが足りない）場合も失敗
+                    If lobj_resp.ContentLength >= 0 And lobj_writer.Length <> lobj_resp.ContentLength Then Throw New IOException(lstr_dllpath)
+                Catch
+                    ' 途中までのファイルは残さない（次回起動時に再取得する）
+                    lobj_writer.Close()
+                    File.Delete(lstr_dllpath)
+                    Throw
+                Finally
+                    ' ストリームを閉じる
+                    lobj_writer.Close()
+                    lobj_reader.Close()
+                End Try
             End If
         Catch ex As Exception
         End Try
@@ -258,32 +268,32 @@ Public Class MainForm
         Try
             If IO.File.Exists(lstr_file) Then
                 ' USB内のINIファイルのシリアル情報を読み込んでHDM8000Info.Serialに情報を更新
-                Dim sr As IO.StreamReader = New IO.StreamReader(lstr_file, System.Text.Encoding.Default)
-                Do While sr.Peek() >= 0
-                    Dim line As String = sr.ReadLine()
-                    ' _DEBUG
-                    ConfigModule.ShowCheckDlg(line)
-
-                    line = line.Trim()
-                    line = line.Trim(vbCr)
-                    line = line.Trim(vbNewLine)
-                    line = line.Trim(vbLf)
-
-                    If line <> "" Then
-                        Dim itm_line() As String = line.Split("="c)
+                Using sr As IO.StreamReader = New IO.StreamReader(lstr_file, System.Text.Encoding.Default)
+                    Do While sr.Peek() >= 0
+                        Dim line As String = sr.ReadLine()
                         ' _DEBUG
-                        ConfigModule.ShowCheckDlg(itm_line(1))
-                        Select Case itm_line(0).ToLower()
-                            Case "serial"
-                                HDM8000Info.Serial = itm_line(1)
-                                getSerial = True
-                            Case "pass"
-                                HDM8000Info.Pass = itm_line(1)
-                                getSerial = True
-                        End Select
-                    End If
-                Loop
-                sr.Close()
+                        ConfigModule.ShowCheckDlg(line)
+
+                        line = line.Trim()
+                        line = line.Trim(vbCr)
+                        line = line.Trim(vbNewLine)
+                        line = line.Trim(vbLf)
+
+                        If line <> "" Then
+                            Dim itm_line() As String = line.Split("="c)
+                            ' _DEBUG
+                            ConfigModule.ShowCheckDlg(itm_line(1))
+                            Select Case itm_line(0).ToLower()
+                                Case "serial"
+                                    HDM8000Info.Serial = itm_line(1)
+                                    getSerial = True
+                                Case "pass"
+                                    HDM8000Info.Pass = itm_line(1)
+                                    getSerial = True
+                            End Select
+                        End If
+                    Loop
+                End Using
             End If
         Catch ex As Exception
             ' _DEBUG
