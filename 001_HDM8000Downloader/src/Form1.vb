@@ -176,10 +176,9 @@ Public Class Form1
         If e.Cancelled Then
 
             Me.Label2.Text = "キャンセルされました。"
-        ElseIf (Not (e.Error) Is Nothing) Then
+        ElseIf e.Error IsNot Nothing Then
 
-            Me.Label2.Text = ("エラー:{" _
-                            + (e.Error.Message + "}"))
+            Me.Label2.Text = "エラー:{" & e.Error.Message & "}"
             ' 途中までのファイルは残さない（次回起動時に再ダウンロードする）
             File.Delete(AppPath & "\" & exeFile)
         Else
@@ -241,7 +240,7 @@ Public Class Form1
 
             Finally
 
-                If response IsNot Nothing = True Then
+                If response IsNot Nothing Then
                     response.Close()
                 End If
 
