@@ -26,12 +26,12 @@ Public Class Form1
         '--------------------------------------------------------------------------------
         If cmds.Length > 1 Then
             ' 本来は「起動オプション」のはずが、「検証テストモード」にする
-            Dim gtstr As String = cmds(1).Trim
+            Dim cmdOption As String = cmds(1).Trim
             ' 上書き保存指定なのか？
-            If gtstr.StartsWith("v=") Then
+            If cmdOption.StartsWith("v=") Then
                 gBoot = _BOOT_OPT._FORCE_OVERWRITE
                 ' 検証テストモードなのか？
-            ElseIf gtstr.ToUpper = "TST" Then
+            ElseIf cmdOption.ToUpper = "TST" Then
                 gTestFlag = True
                 gBoot = _BOOT_OPT._NORMAL_START
             Else
@@ -41,8 +41,8 @@ Public Class Form1
             ' 長さが３以上ならさらなるオプションありと判断し、２番目の要素をチェック
             If cmds.Length > 2 Then
                 ' 検証テストモードなのか？
-                gtstr = cmds(2).ToUpper()
-                If gtstr = "TST" Then
+                cmdOption = cmds(2).ToUpper()
+                If cmdOption = "TST" Then
                     gTestFlag = True
                 End If
             End If
@@ -85,14 +85,14 @@ Public Class Form1
         End Select
 
         AppPath = GetAppPath()
-        If File.Exists(AppPath & "\" & exeFile) Then
+        If File.Exists(AppPath & "\" & ExeFile) Then
             '上書き指定なのか？
             If gBoot = _BOOT_OPT._FORCE_OVERWRITE Then
                 '削除して再ダウンロード
-                File.Delete(AppPath & "\" & exeFile)
+                File.Delete(AppPath & "\" & ExeFile)
             Else
                 ' 既に存在し 
-                Process.Start(AppPath & "\" & exeFile)
+                Process.Start(AppPath & "\" & ExeFile)
                 Me.Close()
                 End     ' この段は不要だが読み易さの為入れている
                 ' ###########  Termination  ###########
@@ -142,7 +142,7 @@ Public Class Form1
     End Sub
     Private Sub localSaveFile(ByVal pURL As String)
 
-        Dim savePath As String = AppPath & "\" & exeFile
+        Dim savePath As String = AppPath & "\" & ExeFile
         Dim uri As System.Uri = New System.Uri(pURL)
 
         If Me.downloadClient Is Nothing Then
@@ -172,7 +172,7 @@ Public Class Form1
     End Sub
     Private Sub downloadClient_DownloadFileCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs)
 
-        Dim flag As Boolean = False
+        Dim downloaded As Boolean = False
         If e.Cancelled Then
 
             Me.Label2.Text = "キャンセルされました。"
@@ -180,11 +180,11 @@ Public Class Form1
 
             Me.Label2.Text = "エラー:{" & e.Error.Message & "}"
             ' 途中までのファイルは残さない（次回起動時に再ダウンロードする）
-            File.Delete(AppPath & "\" & exeFile)
+            File.Delete(AppPath & "\" & ExeFile)
         Else
 
             Me.Label2.Text = "ダウンロードが完了しました。"
-            flag = True
+            downloaded = True
         End If
 
         Call MsgBox(Label2.Text)
@@ -192,9 +192,9 @@ Public Class Form1
         Me.downloadClient.Dispose()
         Me.downloadClient = Nothing
 
-        If flag Then
+        If downloaded Then
 
-            Process.Start(AppPath & "\" & exeFile)
+            Process.Start(AppPath & "\" & ExeFile)
         End If
 
         Me.Close() : End
