@@ -453,7 +453,7 @@ Public Class MainForm
 
     End Sub
 
-    Private Sub brnWiFi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWiFi.Click
+    Private Sub btnWiFi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWiFi.Click
         Dim wf_form As New WifiConfig()
         wf_form.ShowDialog()
         wf_form.Dispose()
