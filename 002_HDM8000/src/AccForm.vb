@@ -139,7 +139,7 @@ Public Class AccForm
             If http_mod.RegistUserInfo(regInfo, sendMail) = True Then
                 ' The cached details are updated only when the server accepts the registration.
                 gCustomerInfo.copyFrom(regInfo)
-                If gUserStatus <= 1 Then
+                If gUserStatus <= _USER_STATUS.NO_REGIST_DRAVIRIA Then
                     gUserStatus = _USER_STATUS.NO_GET_LIMIT
                     MsgBox("アクティベートを行います。" & vbNewLine & "本プログラムを終了してメールを確認してください。", MsgBoxStyle.Exclamation)
                 End If
